@@ -66,9 +66,9 @@ Public Class Form1
 
             RegKey.Close()
             If IniLastFile <> "" Then
-                ' The directory is the text before the last backslash. It becomes the working
+                ' The directory is the text before the last path separator. It becomes the working
                 ' folder, so the file dialog opens there.
-                NewDir = Strings.Left(IniLastFile, InStrRev(IniLastFile, "\") - 1)
+                NewDir = Strings.Left(IniLastFile, InStrRev(IniLastFile, Path.DirectorySeparatorChar) - 1)
                 ChDir(NewDir)
                 ChDrive(Strings.Left(NewDir, 1))
 

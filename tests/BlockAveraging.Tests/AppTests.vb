@@ -43,11 +43,7 @@ Public Class AppTests
 
     <Test>
     Public Sub ExitClosesTheProgram()
-        Dim form As New Form1
-        ' Mono's Close passes over a window that was never shown (.NET closes it). The window is
-        ' made and marked visible without Show, which would run the licence check.
-        Dim handle As IntPtr = form.Handle
-        GetType(Control).GetField("is_visible", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, True)
+        Dim form As Form1 = NewForm1()
 
         form.butExit.PerformClick()
 

@@ -4,7 +4,8 @@
 ''' </summary>
 Module Dialogs
 
-    Sub WhenShown(title As String, answer As Action(Of Form))
+    ' Dispose the timer that it returns where the window may not come.
+    Function WhenShown(title As String, answer As Action(Of Form)) As Timer
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
@@ -18,7 +19,19 @@ Module Dialogs
                 Next
             End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
+
+    ''' <summary>
+    ''' Form1 as the program builds it, made ready for clicks without Show, which would run the
+    ''' licence check: Mono passes over the clicks and the Close of a window never shown.
+    ''' </summary>
+    Function NewForm1() As Form1
+        Dim form As New Form1
+        Dim handle As IntPtr = form.Handle
+        GetType(Control).GetField("is_visible", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, True)
+        Return form
+    End Function
 
     Sub ClickButton(f As Form, text As String)
         FindButton(f, text).PerformClick()

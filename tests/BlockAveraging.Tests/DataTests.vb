@@ -1,0 +1,138 @@
+Imports Microsoft.Win32
+
+''' <summary>Import, block definition, Process and its errors, and the last folder at start.</summary>
+Public Class DataTests
+
+    Const MainKey As String = "Software\QUARINIA_Models\BA"
+
+    Private folder As String
+    Private form As Form1
+    Private lastFile As Object
+
+    <SetUp>
+    Public Sub MakeFolderAndForm()
+        lastFile = Registry.CurrentUser.CreateSubKey(MainKey).GetValue("LastFile")
+        folder = Path.Combine(Path.GetTempPath(), "ba-" & Guid.NewGuid().ToString())
+        Directory.CreateDirectory(folder)
+        form = NewForm1()
+    End Sub
+
+    ' The remembered file is put back: one in the removed folder would fail the next start.
+    <TearDown>
+    Public Sub RemoveFolder()
+        form.Dispose()
+        Directory.Delete(folder, True)
+        Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey(MainKey)
+        If lastFile Is Nothing Then key.DeleteValue("LastFile", False) Else key.SetValue("LastFile", lastFile)
+    End Sub
+
+    ' Writes a file in the test's folder and chooses it with the button's open-file dialog.
+    Friend Shared Function Import(form As Form1, button As Button, folder As String, name As String, ParamArray lines() As String) As String
+        Dim file As String = Path.Combine(folder, name)
+        IO.File.WriteAllLines(file, lines)
+        ' Mono's dialog starts in a folder of its own choosing, which may not exist here.
+        form.openFileDialog1.InitialDirectory = folder
+        ChooseFile(file)
+        button.PerformClick()
+        Return file
+    End Function
+
+    ' Clicks Process and returns the error message it shows, if any.
+    Private Function Process() As String
+        Dim message As String = Nothing
+        Using WhenShown("Error", Sub(box)
+                                     message = MessageText(box)
+                                     ClickButton(box, "OK")
+                                 End Sub)
+            form.butProcess.PerformClick()
+        End Using
+        Return message
+    End Function
+
+    Private Function Blocks() As String()
+        Return File.ReadAllLines(form.txtOutput.Text).Select(Function(l) String.Join(",", l.Split(","c).Select(Function(f) f.Trim()))).ToArray()
+    End Function
+
+    <Test>
+    Public Sub ImportFillsInputAndOutputAndRemembersTheFile()
+        Dim file As String = Import(form, form.butImpDataFile, folder, "flow.csv", "Time,Flow", "1,2.5", "2,3.5")
+
+        Assert.That(form.txtInput.Text, [Is].EqualTo(file))
+        Assert.That(form.txtOutput.Text, [Is].EqualTo(Path.Combine(folder, "flow.out")))
+        Assert.That(form.lblStatusDisplay.Text, [Is].EqualTo("Initialisation Complete!" & vbLf & "Process When Ready..."))
+        Assert.That(Registry.CurrentUser.OpenSubKey(MainKey).GetValue("LastFile"), [Is].EqualTo(file))
+    End Sub
+
+    <Test>
+    Public Sub AutomaticWritesTheBlocksFoundWithNumberAndTolerance()
+        Import(form, form.butImpDataFile, folder, "flow.txt", "1 1", "2 1", "3 1", "4 1", "5 5", "6 5", "7 5", "8 5", "9 5", "10 5")
+        form.txtNum.Text = "2"
+        form.txtTol.Text = "1"
+
+        Assert.That(Process(), [Is].Null)
+
+        Assert.That(Blocks(), [Is].EqualTo({"1,1", "4,1", "5,5", "10,5"}))
+        Assert.That(form.lblStatusDisplay.Text, [Is].EqualTo("Computations Complete"))
+    End Sub
+
+    <Test>
+    Public Sub SpecifiedWritesTheBlocksEndingAtTheDriverTimes()
+        Import(form, form.butImpDataFile, folder, "flow.csv", "1,1", "2,2", "3,3", "4,4", "5,8")
+        form.radSpec.Checked = True
+        Import(form, form.butImpBlkDriverFile, folder, "ends.csv", "3", "5")
+
+        Assert.That(Process(), [Is].Null)
+
+        Assert.That(Blocks(), [Is].EqualTo({"1,2", "3,2", "4,6", "5,6"}))
+    End Sub
+
+    <Test>
+    Public Sub ProcessErrorsAreShownAndTheWindowStaysUsable()
+        Import(form, form.butImpDataFile, folder, "flow.csv", "1,1", "2,x", "3,3")
+        Dim message As String = Process()
+        StringAssert.StartsWith("Error # 13 ", message)
+        StringAssert.EndsWith(vbCr & "Check file format (I15)", message)
+
+        Import(form, form.butImpDataFile, folder, "flow.csv", "1,1", "2,2", "3,3")
+        form.radSpec.Checked = True
+        Import(form, form.butImpBlkDriverFile, folder, "ends.csv", "4")
+        StringAssert.StartsWith("Error # 9 ", Process())
+
+        form.txtOutput.Text = folder
+        StringAssert.StartsWith("Error #", Process())
+
+        Assert.That(form.Cursor, [Is].EqualTo(Cursors.Arrow))
+        form.txtOutput.Text = Path.Combine(folder, "flow.out")
+        Import(form, form.butImpBlkDriverFile, folder, "ends.csv", "3")
+        Assert.That(Process(), [Is].Null)
+    End Sub
+
+    <Test>
+    Public Sub BlockDefinitionSwitchesBetweenParametersAndDriverFile()
+        form.radSpec.Checked = True
+        Assert.That(form.fmeAutoOptions.Enabled, [Is].False)
+
+        form.radAuto.Checked = True
+        Assert.That(form.fmeAutoOptions.Enabled, [Is].True)
+    End Sub
+
+    <Test>
+    Public Sub StartMakesTheRememberedFilesFolderTheWorkingFolder()
+        form = New Form1
+        Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey(MainKey)
+        Dim before As String = Environment.CurrentDirectory
+        key.SetValue("LastFile", Path.Combine(folder, "flow.csv"))
+        WhenShown("Enter a valid Block Averaging license key",
+            Sub(dlg)
+                WhenShown("License Check", Sub(box) ClickButton(box, "OK"))
+                ClickButton(dlg, "Cancel")
+            End Sub)
+
+        form.Show()
+        Dim after As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = before
+
+        Assert.That(after, [Is].EqualTo(folder))
+    End Sub
+
+End Class

@@ -1,41 +1,6 @@
-Imports Microsoft.Win32
-
 ''' <summary>Import, block definition, Process and its errors, and the last folder at start.</summary>
 Public Class DataTests
-
-    Const MainKey As String = "Software\QUARINIA_Models\BA"
-
-    Private folder As String
-    Private form As Form1
-    Private lastFile As Object
-
-    <SetUp>
-    Public Sub MakeFolderAndForm()
-        lastFile = Registry.CurrentUser.CreateSubKey(MainKey).GetValue("LastFile")
-        folder = Path.Combine(Path.GetTempPath(), "ba-" & Guid.NewGuid().ToString())
-        Directory.CreateDirectory(folder)
-        form = NewForm1()
-    End Sub
-
-    ' The remembered file is put back: one in the removed folder would fail the next start.
-    <TearDown>
-    Public Sub RemoveFolder()
-        form.Dispose()
-        Directory.Delete(folder, True)
-        Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey(MainKey)
-        If lastFile Is Nothing Then key.DeleteValue("LastFile", False) Else key.SetValue("LastFile", lastFile)
-    End Sub
-
-    ' Writes a file in the test's folder and chooses it with the button's open-file dialog.
-    Friend Shared Function Import(form As Form1, button As Button, folder As String, name As String, ParamArray lines() As String) As String
-        Dim file As String = Path.Combine(folder, name)
-        IO.File.WriteAllLines(file, lines)
-        ' Mono's dialog starts in a folder of its own choosing, which may not exist here.
-        form.openFileDialog1.InitialDirectory = folder
-        ChooseFile(file)
-        button.PerformClick()
-        Return file
-    End Function
+    Inherits FormTests
 
     ' Clicks Process and returns the error message it shows, if any.
     Private Function Process() As String
@@ -55,17 +20,17 @@ Public Class DataTests
 
     <Test>
     Public Sub ImportFillsInputAndOutputAndRemembersTheFile()
-        Dim file As String = Import(form, form.butImpDataFile, folder, "flow.csv", "Time,Flow", "1,2.5", "2,3.5")
+        Dim file As String = Import(form.butImpDataFile, "flow.csv", "Time,Flow", "1,2.5", "2,3.5")
 
         Assert.That(form.txtInput.Text, [Is].EqualTo(file))
         Assert.That(form.txtOutput.Text, [Is].EqualTo(Path.Combine(folder, "flow.out")))
         Assert.That(form.lblStatusDisplay.Text, [Is].EqualTo("Initialisation Complete!" & vbLf & "Process When Ready..."))
-        Assert.That(Registry.CurrentUser.OpenSubKey(MainKey).GetValue("LastFile"), [Is].EqualTo(file))
+        Assert.That(Microsoft.Win32.Registry.CurrentUser.OpenSubKey(MainKey).GetValue("LastFile"), [Is].EqualTo(file))
     End Sub
 
     <Test>
     Public Sub AutomaticWritesTheBlocksFoundWithNumberAndTolerance()
-        Import(form, form.butImpDataFile, folder, "flow.txt", "1 1", "2 1", "3 1", "4 1", "5 5", "6 5", "7 5", "8 5", "9 5", "10 5")
+        Import(form.butImpDataFile, "flow.txt", "1 1", "2 1", "3 1", "4 1", "5 5", "6 5", "7 5", "8 5", "9 5", "10 5")
         form.txtNum.Text = "2"
         form.txtTol.Text = "1"
 
@@ -77,9 +42,9 @@ Public Class DataTests
 
     <Test>
     Public Sub SpecifiedWritesTheBlocksEndingAtTheDriverTimes()
-        Import(form, form.butImpDataFile, folder, "flow.csv", "1,1", "2,2", "3,3", "4,4", "5,8")
+        Import(form.butImpDataFile, "flow.csv", "1,1", "2,2", "3,3", "4,4", "5,8")
         form.radSpec.Checked = True
-        Import(form, form.butImpBlkDriverFile, folder, "ends.csv", "3", "5")
+        Import(form.butImpBlkDriverFile, "ends.csv", "3", "5")
 
         Assert.That(Process(), [Is].Null)
 
@@ -88,14 +53,14 @@ Public Class DataTests
 
     <Test>
     Public Sub ProcessErrorsAreShownAndTheWindowStaysUsable()
-        Import(form, form.butImpDataFile, folder, "flow.csv", "1,1", "2,x", "3,3")
+        Import(form.butImpDataFile, "flow.csv", "1,1", "2,x", "3,3")
         Dim message As String = Process()
         StringAssert.StartsWith("Error # 13 ", message)
         StringAssert.EndsWith(vbCr & "Check file format (I15)", message)
 
-        Import(form, form.butImpDataFile, folder, "flow.csv", "1,1", "2,2", "3,3")
+        Import(form.butImpDataFile, "flow.csv", "1,1", "2,2", "3,3")
         form.radSpec.Checked = True
-        Import(form, form.butImpBlkDriverFile, folder, "ends.csv", "4")
+        Import(form.butImpBlkDriverFile, "ends.csv", "4")
         StringAssert.StartsWith("Error # 9 ", Process())
 
         form.txtOutput.Text = folder
@@ -103,7 +68,7 @@ Public Class DataTests
 
         Assert.That(form.Cursor, [Is].EqualTo(Cursors.Arrow))
         form.txtOutput.Text = Path.Combine(folder, "flow.out")
-        Import(form, form.butImpBlkDriverFile, folder, "ends.csv", "3")
+        Import(form.butImpBlkDriverFile, "ends.csv", "3")
         Assert.That(Process(), [Is].Null)
     End Sub
 
@@ -119,7 +84,7 @@ Public Class DataTests
     <Test>
     Public Sub StartMakesTheRememberedFilesFolderTheWorkingFolder()
         form = New Form1
-        Dim key As RegistryKey = Registry.CurrentUser.CreateSubKey(MainKey)
+        Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(MainKey)
         Dim before As String = Environment.CurrentDirectory
         key.SetValue("LastFile", Path.Combine(folder, "flow.csv"))
         WhenShown("Enter a valid Block Averaging license key",

@@ -67,6 +67,7 @@ Public Class LicenseTests
 
         StringAssert.Contains("Click ""OK"" to request a 180-days trial license directly.", question)
         Dim mail As String = File.ReadAllText(outbox)
+        File.Delete(outbox)
         Dim header As String = "To: software@licensing.example" & vbLf & "Subject: Request for new/updated BAv1 license" & vbLf & vbLf
         StringAssert.StartsWith(header & "The product ID is: P-123" & vbLf & "The product key generated for this computer is:  " & productKey & vbLf, mail)
         StringAssert.Contains(header & "The product ID is: TRIAL" & vbLf & "The product key generated for this computer is:  " & productKey & vbLf, mail)

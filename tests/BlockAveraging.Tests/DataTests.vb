@@ -83,6 +83,7 @@ Public Class DataTests
 
     <Test>
     Public Sub StartMakesTheRememberedFilesFolderTheWorkingFolder()
+        form.Dispose()
         form = New Form1
         Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(MainKey)
         Dim before As String = Environment.CurrentDirectory

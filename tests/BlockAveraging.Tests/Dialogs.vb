@@ -34,20 +34,11 @@ Module Dialogs
     End Function
 
     Sub ClickButton(f As Form, text As String)
-        FindButton(f, text).PerformClick()
+        FindAll(Of Button)(f).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
     End Sub
 
     Function FindControl(Of T As Control)(f As Control, name As String) As T
         Return CType(f.Controls.Find(name, True).Single(), T)
-    End Function
-
-    Private Function FindButton(c As Control, text As String) As Button
-        For Each child As Control In c.Controls
-            If TypeOf child Is Button AndAlso child.Text.Replace("&", "") = text Then Return CType(child, Button)
-            Dim found As Button = FindButton(child, text)
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
     End Function
 
     ''' <summary>The text of a MessageBox, which Mono draws and keeps in a field of its own.</summary>

@@ -60,6 +60,7 @@ Public Class Form1
         If RegKey Is Nothing Then
             ' Created on first run, when there is no stored last file yet.
             RegKey = Registry.CurrentUser.CreateSubKey(strMainRegKey)
+            RegKey.Close()
 
         Else
             IniLastFile = RegKey.GetValue("LastFile", "").ToString
@@ -136,7 +137,7 @@ GetINISettings_Error:
         sender = CType(eventSender, Button)
         openFileDialog1.Filter = "CSV Files (*.csv)|*.csv|All Files (*.*)|*.*"
         openFileDialog1.FilterIndex = 1
-        openFileDialog1.ShowDialog()
+        If openFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         If openFileDialog1.FileName = "" Then Exit Sub
 
@@ -157,6 +158,7 @@ GetINISettings_Error:
             lblStatusDisplay.Refresh()
 
             N = 1
+            ReDim arrData(2, 0)
 
             'Set the title from the file name that it comes from
             Title = System.IO.Path.GetFileNameWithoutExtension(openFileDialog1.FileName)
@@ -369,9 +371,9 @@ Process_Exit:
     End Sub
     Function Round(ByRef NumberArg As System.Object) As Short
 
-        ' Adds 0.5 only when the number ends in one decimal digit after a point, which is the only
-        ' fraction MP / 2 can have. 2.5 becomes 3, and 2 stays 2.
-        If Strings.Left(Strings.Right(NumberArg, 2), 1) = "." Then
+        ' Adds 0.5 only when the number ends in one decimal digit after the decimal separator, which
+        ' is the only fraction MP / 2 can have. 2.5 becomes 3, and 2 stays 2.
+        If Strings.Left(Strings.Right(NumberArg, 2), 1) = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator Then
             Round = NumberArg + 0.5
 
         Else

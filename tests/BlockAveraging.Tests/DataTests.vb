@@ -20,6 +20,10 @@ Public Class DataTests
 
     <Test>
     Public Sub ImportFillsInputAndOutputAndRemembersTheFile()
+        ' A first file with a title line and no reading is read too.
+        Import(form.butImpDataFile, "flow.csv", "Time,Flow")
+        Assert.That(form.lblStatusDisplay.Text, [Is].EqualTo("Initialisation Complete!" & vbLf & "Process When Ready..."))
+
         Dim file As String = Import(form.butImpDataFile, "flow.csv", "Time,Flow", "1,2.5", "2,3.5")
 
         Assert.That(form.txtInput.Text, [Is].EqualTo(file))
@@ -38,6 +42,18 @@ Public Class DataTests
 
         Assert.That(Blocks(), [Is].EqualTo({"1,1", "4,1", "5,5", "10,5"}))
         Assert.That(form.lblStatusDisplay.Text, [Is].EqualTo("Computations Complete"))
+
+        ' An odd Number steps by half of it rounded up, whatever the decimal separator.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Import(form.butImpDataFile, "flow.txt", "1 1", "2 1", "3 1", "4 1", "5 1", "6 5", "7 5", "8 5", "9 5", "10 5")
+            form.txtNum.Text = "5"
+            Assert.That(Process(), [Is].Null)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.That(Blocks(), [Is].EqualTo({"1,1", "5,1", "6,5", "10,5"}))
     End Sub
 
     <Test>
@@ -48,6 +64,13 @@ Public Class DataTests
 
         Assert.That(Process(), [Is].Null)
 
+        Assert.That(Blocks(), [Is].EqualTo({"1,2", "3,2", "4,6", "5,6"}))
+
+        ' A cancelled driver dialog keeps the driver's times, though the data file was chosen last.
+        Import(form.butImpDataFile, "flow.csv", "1,1", "2,2", "3,3", "4,4", "5,8")
+        WhenShown("Open", Sub(f) ClickButton(f, "Cancel"))
+        form.butImpBlkDriverFile.PerformClick()
+        Assert.That(Process(), [Is].Null)
         Assert.That(Blocks(), [Is].EqualTo({"1,2", "3,2", "4,6", "5,6"}))
     End Sub
 

@@ -131,8 +131,8 @@ GetINISettings_Error:
         Dim sender As Button
         Dim senderName As String
         Dim sepArray() As String
-        Dim vNameArray() As Char = {" "}
-        Dim vContent() As Char = {","}
+        Dim SpaceSeparator() As Char = {" "}
+        Dim CommaSeparator() As Char = {","}
 
         sender = CType(eventSender, Button)
         openFileDialog1.Filter = "CSV Files (*.csv)|*.csv|All Files (*.*)|*.*"
@@ -170,9 +170,9 @@ GetINISettings_Error:
             ' If the line has any comma, it splits on commas; otherwise it splits on spaces. Empty
             ' entries are dropped, so repeated separators count as one.
             If InString.Contains(","c) Then
-                sepArray = InString.Split(vContent, StringSplitOptions.RemoveEmptyEntries)
+                sepArray = InString.Split(CommaSeparator, StringSplitOptions.RemoveEmptyEntries)
             Else
-                sepArray = InString.Split(vNameArray, StringSplitOptions.RemoveEmptyEntries)
+                sepArray = InString.Split(SpaceSeparator, StringSplitOptions.RemoveEmptyEntries)
             End If
 
             ' Lines with fewer than two fields are skipped.
@@ -201,9 +201,9 @@ GetINISettings_Error:
             While Not EOF(1)
                 InString = LineInput(1)
                 If InString.Contains(","c) Then
-                    sepArray = InString.Split(vContent, StringSplitOptions.RemoveEmptyEntries)
+                    sepArray = InString.Split(CommaSeparator, StringSplitOptions.RemoveEmptyEntries)
                 Else
-                    sepArray = InString.Split(vNameArray, StringSplitOptions.RemoveEmptyEntries)
+                    sepArray = InString.Split(SpaceSeparator, StringSplitOptions.RemoveEmptyEntries)
                 End If
 
                 If sepArray.Length > 1 Then
@@ -252,9 +252,9 @@ STOPLoop:
             While Not EOF(1)
                 InString = LineInput(1)
                 If InString.Contains(","c) Then
-                    sepArray = InString.Split(vContent, StringSplitOptions.RemoveEmptyEntries)
+                    sepArray = InString.Split(CommaSeparator, StringSplitOptions.RemoveEmptyEntries)
                 Else
-                    sepArray = InString.Split(vNameArray, StringSplitOptions.RemoveEmptyEntries)
+                    sepArray = InString.Split(SpaceSeparator, StringSplitOptions.RemoveEmptyEntries)
                 End If
 
                 ' Only the first field of each driver line is used, as a block end time.

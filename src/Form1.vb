@@ -395,7 +395,7 @@ Process_Exit:
 
         S1 = 1
 MainLoop:
-        ComeFrom300 = True
+        ComeFromMainLoop = True
         Sum1 = 0
         E1 = S1 + MP - 1
 
@@ -410,7 +410,7 @@ MainLoop:
         S2 = S1 + BlockOffset
         JC = 1
 InLoop:
-        ComeFrom300 = False
+        ComeFromMainLoop = False
         JC = JC + 1
         E2 = S2 + MP - 1
         If E2 > NTOTAL Then GoTo TOLoop
@@ -463,7 +463,7 @@ OUTLoop:
 
 TOLoop:
         'Last value
-        If ComeFrom300 = True Then
+        If ComeFromMainLoop = True Then
 
             For N = S1 To NTOTAL
                 Sum1 = Sum1 + arrData(2, N)
@@ -568,7 +568,7 @@ Label600:
 
     'Integers
     Dim X As Integer
-    Dim ComeFrom300 As Boolean
+    Dim ComeFromMainLoop As Boolean
     Dim TOL As Double
 
     'Objects (Not sure of variable type)

@@ -516,15 +516,15 @@ FINISH:
             N = N + 1
             JC = N
 
-Label500:
+SumLoop:
             Sum1 = Sum1 + arrData(2, N)
             ' Block ends are matched by exact text. Each end time must appear in the data file
             ' written exactly as it is in the driver file.
-            If arrData(1, N) = arrEndTimes(X) Then GoTo Label600
+            If arrData(1, N) = arrEndTimes(X) Then GoTo BlockEnd
             N = N + 1
-            GoTo Label500
+            GoTo SumLoop
 
-Label600:
+BlockEnd:
             Nm = N - JC + 1
             Avg1 = Sum1 / Nm
             PrintLine(2, arrData(1, JC), ",", Avg1)

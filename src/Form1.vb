@@ -288,7 +288,6 @@ STOPLoop:
     Private Sub Process_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles butProcess.Click
         Dim iState As Integer
         Dim bGotError As Integer 'True or False
-        Dim NewPos As Integer
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -323,7 +322,6 @@ Process_Error:
             bGotError = -1 'True
 
             If iState = 1 Then
-                NewPos = 10
                 Dim ErrorMsg As String = ""
                 Select Case Err.Number
                     Case 13
@@ -408,10 +406,8 @@ MainLoop:
         Avg1 = Sum1 / MP
 
         S2 = S1 + BlockOffset
-        JC = 1
 InLoop:
         ComeFromMainLoop = False
-        JC = JC + 1
         E2 = S2 + MP - 1
         If E2 > NTOTAL Then GoTo TOLoop
         Sum2 = 0

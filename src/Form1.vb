@@ -100,7 +100,7 @@ GetINISettings_Error:
 
                 End Select
 
-                ErrorMsg = "Error #" & Str(Err.Number) & ".   " & Err.Description & "." & Chr(13) & ErrorMsg
+                ErrorMsg = "Error #" & Str(Err.Number) & ".   " & Err.Description & "." & vbCr & ErrorMsg
                 MsgBox(ErrorMsg, vbOKOnly, "Error")
 
             Else
@@ -270,7 +270,7 @@ STOPLoop:
 
 
         FileClose(1)
-        lblStatusDisplay.Text = "Initialisation Complete!" & Chr(10) & "Process When Ready..."
+        lblStatusDisplay.Text = "Initialisation Complete!" & vbLf & "Process When Ready..."
         lblStatusDisplay.Refresh()
 
         If Not chartResult Is Nothing Then
